@@ -204,7 +204,6 @@ Partial Public Class Principal
 
     End Sub
 
-    Delegate Sub SetTextCallback(ByVal [text] As String, ByVal [text2] As String)
 
     Private Sub SetText(ByVal [text] As String, ByVal [text2] As String)
         ' InvokeRequired required compares the thread ID of the
@@ -237,7 +236,6 @@ Partial Public Class Principal
 
     End Sub
 
-    Delegate Sub SetVSoftCallback(ByVal [text] As String)
 
     Private Sub SetVSoft(ByVal [text] As String)
         ' InvokeRequired required compares the thread ID of the
@@ -260,7 +258,6 @@ Partial Public Class Principal
         End If
     End Sub
 
-    Delegate Sub SetFechaCallback(ByVal [yeard] As String, ByVal [month] As String, ByVal [day] As String, ByVal [hour] As String, ByVal [minute] As String, ByVal [second] As String)
 
     Private Sub SetFecha(ByVal [yeard] As String, ByVal [month] As String, ByVal [day] As String, ByVal [hour] As String, ByVal [minute] As String, ByVal [second] As String)
         ' InvokeRequired required compares the thread ID of the
@@ -284,7 +281,6 @@ Partial Public Class Principal
 
     End Sub
 
-    Delegate Sub SetConfigLampCallback(ByVal Color1Lamp1 As Integer, ByVal Color2Lamp1 As Integer, ByVal configLamp1 As Integer, ByVal Color1Lamp2 As Integer, ByVal Color2Lamp2 As Integer, ByVal configLamp2 As Integer, ByVal Color1Lamp3 As Integer, ByVal Color2Lamp3 As Integer, ByVal configLamp3 As Integer, ByVal Color1Lamp4 As Integer, ByVal Color2Lamp4 As Integer, ByVal configLamp4 As Integer)
 
     Private Sub SetConfigLamp(ByVal Color1Lamp1 As Integer, ByVal Color2Lamp1 As Integer, ByVal configLamp1 As Integer, ByVal Color1Lamp2 As Integer, ByVal Color2Lamp2 As Integer, ByVal configLamp2 As Integer, ByVal Color1Lamp3 As Integer, ByVal Color2Lamp3 As Integer, ByVal configLamp3 As Integer, ByVal Color1Lamp4 As Integer, ByVal Color2Lamp4 As Integer, ByVal configLamp4 As Integer)
         ' InvokeRequired required compares the thread ID of the
@@ -315,7 +311,6 @@ Partial Public Class Principal
         End If
     End Sub
 
-    Delegate Sub SetParametroCallback(ByVal IdParametro As String, ByVal ValorParametro As String)
 
     Private Sub SetParametro(ByVal IdParametro As String, ByVal ValorParametro As String)
         ' InvokeRequired required compares the thread ID of the
@@ -332,7 +327,6 @@ Partial Public Class Principal
         End If
     End Sub
 
-    Delegate Sub SetIDTrenCallback(ByVal [ID] As String)
 
 
     Private Sub SetIDTren(ByVal [ID] As String)
@@ -358,7 +352,6 @@ Partial Public Class Principal
 
     End Sub
 
-    Delegate Sub SetProgressBarCallback(ByVal [max] As Integer)
 
     Private Sub SetProgressBar(ByVal [max] As Integer)
         ' InvokeRequired required compares the thread ID of the

@@ -1,4 +1,0 @@
-Partial Class Principal
-    Inherits System.Windows.Forms.Form
-
-End Class
