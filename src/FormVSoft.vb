@@ -4,6 +4,7 @@ Public Class FormVSoft
     Inherits System.Windows.Forms.Form
 
     Friend WithEvents LabelVersion As System.Windows.Forms.Label
+    Friend WithEvents BtAceptar As System.Windows.Forms.Button
 
     Public Sub New()
         InitializeComponent()
@@ -11,6 +12,7 @@ Public Class FormVSoft
 
     Private Sub InitializeComponent()
         Me.LabelVersion = New System.Windows.Forms.Label()
+        Me.BtAceptar = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'LabelVersion
@@ -19,10 +21,20 @@ Public Class FormVSoft
         Me.LabelVersion.Location = New System.Drawing.Point(24, 24)
         Me.LabelVersion.Name = "LabelVersion"
         '
+        'BtAceptar
+        '
+        Me.BtAceptar.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.BtAceptar.Location = New System.Drawing.Point(100, 56)
+        Me.BtAceptar.Name = "BtAceptar"
+        Me.BtAceptar.Text = "Aceptar"
+        '
         'FormVSoft
         '
-        Me.ClientSize = New System.Drawing.Size(280, 70)
+        Me.AcceptButton = Me.BtAceptar
+        Me.CancelButton = Me.BtAceptar
+        Me.ClientSize = New System.Drawing.Size(280, 92)
         Me.Controls.Add(Me.LabelVersion)
+        Me.Controls.Add(Me.BtAceptar)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Name = "FormVSoft"
         Me.Text = "Version Firmware"
