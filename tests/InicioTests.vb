@@ -1,0 +1,49 @@
+<Collection("Programa")>
+Public Class InicioTests
+    Private ReadOnly x As Programa
+
+    Public Sub New(ByVal programa As Programa)
+        x = programa
+    End Sub
+
+    ' The menus, among those that login and connection switch, that a user can reach.
+    Private Function Activos() As String
+        Return x.Ui(Function() String.Join(" ", From m In New ToolStripItem() {x.P.ConexionMenu, x.P.DatosMenu, x.P.PedirDatosDassMenu, x.P.AbrirArchivoMenu, x.P.GenerarArchivoMenu, x.P.BorrarDatosDassMenu, x.P.GraficoMenu, x.P.ConfigurarMenu, x.P.FirmwareMenu}
+                                                Where m.Enabled AndAlso (m.OwnerItem Is Nothing OrElse m.OwnerItem.Enabled) Select m.Name))
+    End Function
+
+    <Fact>
+    Public Sub ArrancaConElPanelDeLoginYLosMenusApagados()
+        Assert.Equal(New Boolean() {True, False, False, False, False, False}, x.Inicio)
+        Assert.Equal("Programa Mantenimiento DASS", x.Ui(Function() x.P.Text))
+    End Sub
+
+    <Fact>
+    Public Sub CadaUsuarioTieneSusMenusYUnParErroneoNoCambiaNada()
+        x.Reiniciar()
+        x.Entrar("u2", "1234")
+        Assert.True(x.Ui(Function() x.P.PanelLogueo.Visible))
+        Assert.Equal("", Activos())
+
+        x.Entrar("u1", "1234")
+        Assert.False(x.Ui(Function() x.P.PanelLogueo.Visible))
+        Assert.Equal("ConexionMenu DatosMenu AbrirArchivoMenu", Activos())
+        x.Conectar("u1", "1234")
+        Assert.Equal("ConexionMenu DatosMenu PedirDatosDassMenu AbrirArchivoMenu GenerarArchivoMenu GraficoMenu", Activos())
+
+        x.Reiniciar()
+        x.Entrar("u2", "5678")
+        Assert.Equal("ConexionMenu DatosMenu AbrirArchivoMenu", Activos())
+        x.Conectar("u2", "5678")
+        Assert.Equal("ConexionMenu DatosMenu PedirDatosDassMenu AbrirArchivoMenu GenerarArchivoMenu BorrarDatosDassMenu GraficoMenu ConfigurarMenu FirmwareMenu", Activos())
+    End Sub
+
+    <Fact>
+    Public Sub AcercaDeAbreSuDialogo()
+        x.Pulsar(x.P.AcercaDeToolStripMenuItem)
+        Dim acerca As FormAcerca = x.Dialogo(Of FormAcerca)()
+        Assert.Equal("Programa Mantenimiento DASS", x.Ui(Function() acerca.LabelPrograma.Text))
+        x.Ui(Sub() acerca.Close())
+    End Sub
+
+End Class
