@@ -368,7 +368,7 @@ Partial Public Class Principal
 
     End Sub
 
-    Private Sub btnSendData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnSendData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendData.Click
         Try
             SerialPort1.Write(txtData.Text)
         Catch ex As Exception
@@ -377,7 +377,7 @@ Partial Public Class Principal
         End Try
     End Sub
 
-    Private Sub btnPedirDatos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnPedirDatos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPedirDatos.Click
 
         ' The table and progress bar are reset before the first request so rows from an earlier
         ' download are not mixed in.
@@ -417,7 +417,7 @@ Partial Public Class Principal
         End Try
     End Sub
 
-    Private Sub btclearcnt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btclearcnt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btclearcnt.Click
 
         ' Resets the record-byte count shown in txtCntDatos.
         Variables.CntRxBuffer = 0

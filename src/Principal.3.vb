@@ -361,7 +361,7 @@ Partial Public Class Principal
     End Sub
 
     ' ponemos las filas en la tabla temporal
-    Private Function AddFilaTabla(ByVal MiTablaTemp As DataTable, ByVal Day As Integer, ByVal Month As Integer, ByVal Year As Integer, ByVal Hour As Integer, ByVal Minute As Integer, ByVal Second As Integer, _
+    Private Function AddFilaTabla(ByVal MiTablaTemp As DataTable, ByVal Year As Integer, ByVal Month As Integer, ByVal Day As Integer, ByVal Hour As Integer, ByVal Minute As Integer, ByVal Second As Integer, _
                                 ByVal Color As Integer, ByVal Pulsador As Integer)
 
 
@@ -604,7 +604,7 @@ Partial Public Class Principal
 
     End Sub
 
-    Private Sub actualizargrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub actualizargrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles actualizargrid.Click
 
         Dim cuenta As Integer
 
