@@ -82,7 +82,8 @@ Partial Public Class Principal
                     ' and bits 3-1.
                     Dim Pulsador As Byte = (RxBuffer(myindex_payload * 6 + 12) And &HE) >> 1
 
-                    AddFilaTabla(Variables.MiTablaTemp, Ano, MesAno, DiaMes, HoraDia, Minuto, SegundoHora, Ean, Pulsador)
+                    ' The table can be bound to DataGrid2, so rows are added on the form's thread.
+                    Me.Invoke(New Action(Sub() AddFilaTabla(Variables.MiTablaTemp, Ano, MesAno, DiaMes, HoraDia, Minuto, SegundoHora, Ean, Pulsador)))
 
 
                 Next myindex_payload
@@ -383,6 +384,7 @@ Partial Public Class Principal
         ' download are not mixed in.
         ProgressBar1.Value = 0
 
+        DataGrid2.DataSource = Nothing
         Variables.MiTablaTemp.Clear()
 
         ' Starts from PaqueteActual, which is set back to 0 when a download completes.

@@ -802,7 +802,8 @@ Partial Public Class Principal
 
         ProgressBar1.Value = 0
         ' Emptying the temporary table first keeps a new download from appending to the previous
-        ' one.
+        ' one. The grid lets go of it first, so that it is not left on an empty table.
+        DataGrid2.DataSource = Nothing
         MiTablaTemp.Clear()
         PedirDatos(e)
 
