@@ -79,9 +79,9 @@ Module DassDevice
         Do
             Dim n As Integer = read(master, buffer, New IntPtr(buffer.Length)).ToInt32()
             If n <= 0 Then Return 1
-            Console.WriteLine("RX " & BitConverter.ToString(buffer, 0, n).Replace("-", " "))
             recibido.AddRange(buffer.Take(n))
             Atender(recibido)
+            Console.WriteLine("RX " & BitConverter.ToString(buffer, 0, n).Replace("-", " "))
         Loop
     End Function
 
