@@ -31,12 +31,19 @@ Public Class Programa
         Inicio = Ui(Function() New Boolean() {P.PanelLogueo.Visible, P.ConexionMenu.Enabled, P.DatosMenu.Enabled, P.GraficoMenu.Enabled, P.ConfigurarMenu.Enabled, P.FirmwareMenu.Enabled})
     End Sub
 
+    ' Runs on the program's own thread; a window left open there fails the test instead of hanging it.
     Public Function Ui(Of T)(ByVal funcion As Func(Of T)) As T
-        Return CType(P.Invoke(funcion), T)
+        If Not P.InvokeRequired Then Return funcion()
+        Dim llamada As IAsyncResult = P.BeginInvoke(funcion)
+        If Not llamada.AsyncWaitHandle.WaitOne(TimeSpan.FromSeconds(20)) Then Throw New TimeoutException("the program does not answer")
+        Return CType(P.EndInvoke(llamada), T)
     End Function
 
     Public Sub Ui(ByVal accion As Action)
-        P.Invoke(accion)
+        Ui(Function()
+               accion()
+               Return True
+           End Function)
     End Sub
 
     ' Clicks as a user does: nothing happens unless the control can be clicked on screen. Luego
