@@ -46,4 +46,14 @@ Public Class InicioTests
         x.Ui(Sub() acerca.Close())
     End Sub
 
+    <Fact>
+    Public Sub CadaMenuMuestraSuPantalla()
+        x.Conectar()
+        For Each caso In {(x.P.ConfigurarFechaMenu, "PanelFecha"), (x.P.ConfigurarPulsadoresMenu, "PanelLamparas"),
+                          (x.P.ConfigurarParametrosMenu, "PanelModificarParametro"), (x.P.GraficoMenu, "PanelGrafico")}
+            x.Pulsar(caso.Item1)
+            Assert.Equal({caso.Item2}, x.Ui(Function() x.P.Controls.OfType(Of Panel)().Where(Function(p) p.Visible).Select(Function(p) p.Name).ToArray()))
+        Next
+    End Sub
+
 End Class

@@ -82,6 +82,34 @@ Public Class Programa
         Return formulario
     End Function
 
+    ' The modal window that is open over the program: a file dialog or a message box.
+    Public Function Modal() As Form
+        Dim ventana As Form = Nothing
+        Esperar(Function()
+                    ventana = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                    Return ventana IsNot Nothing
+                End Function, "for a dialog")
+        Return ventana
+    End Function
+
+    ' Types the path into the file dialog that is open and accepts it.
+    Public Sub ElegirFichero(ByVal ruta As String)
+        Dim dialogo As Form = Modal()
+        Ui(Sub()
+               dialogo.ActiveControl.Text = ruta
+               dialogo.AcceptButton.PerformClick()
+           End Sub)
+    End Sub
+
+    ' Closes the message box that is open and gives back the texts it holds.
+    Public Function Aceptar() As String
+        Dim mensaje As Form = Modal()
+        Dim textos As String = String.Join(" ", From campo In mensaje.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+                                                Where campo.FieldType Is GetType(String) Select CStr(campo.GetValue(mensaje)))
+        Ui(Sub() mensaje.AcceptButton.PerformClick())
+        Return textos
+    End Function
+
     ' The program has no way to log out: this puts the login state back as it starts.
     Public Sub Reiniciar()
         Ui(Sub()

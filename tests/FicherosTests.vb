@@ -1,0 +1,102 @@
+<Collection("Programa")>
+Public Class FicherosTests
+    Private ReadOnly x As Programa
+    Private ReadOnly pulsaciones As String() = File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pulsaciones.txt"))
+    Private ReadOnly fichero As String = Path.Combine(Path.GetTempPath(), "fichero.csv")
+
+    Public Sub New(ByVal programa As Programa)
+        x = programa
+    End Sub
+
+    Private Sub Descargar()
+        x.Ui(Sub() x.P.txtDataReceived.Clear())
+        x.Pulsar(x.P.PedirDatosDassMenu)
+        x.Esperar(Function() x.P.txtDataReceived.Text.Contains("COMPLETO"), "for COMPLETO")
+    End Sub
+
+    Private Sub Abrir(ByVal ruta As String)
+        x.PulsarSinEsperar(x.P.AbrirArchivoMenu)
+        x.ElegirFichero(ruta)
+    End Sub
+
+    <Fact>
+    Public Sub GenerarCsvGuardaLaTablaDelEquipo()
+        File.Delete(fichero)
+        x.Conectar()
+        Descargar()
+        x.PulsarSinEsperar(x.P.GenerarArchivoMenu)
+        x.ElegirFichero(fichero)
+        ' The grid's row for a new entry has no values: the export shows that error after the rows.
+        x.Aceptar()
+        x.Esperar(Function() File.Exists(fichero) AndAlso File.ReadAllLines(fichero).Length = pulsaciones.Length + 1, "for the file")
+        Assert.Equal({"Fecha;Color;Pulsador"}.Concat(pulsaciones.OrderBy(Function(l) l)), File.ReadAllLines(fichero))
+    End Sub
+
+    <Fact>
+    Public Sub AbrirCsvLlenaLaTablaDelFicheroOMuestraSuError()
+        File.WriteAllLines(fichero, {"Fecha;Color;Pulsador", "2025-03-15 08:00:00;1;2", "2025-03-16 09:30:00;3;1"})
+        x.Conectar("u1", "1234")
+        Abrir(fichero)
+        x.Esperar(Function() x.P.DataGrid.DataSource Is Variables.MiTabla)
+        Assert.Equal({"Fecha", "Color", "Pulsador"}, x.Ui(Function() Variables.MiTabla.Columns.Cast(Of DataColumn)().Select(Function(c) c.ColumnName).ToArray()))
+        Assert.Equal({"2025-03-15 08:00:00;1;2", "2025-03-16 09:30:00;3;1"}, x.Ui(Function() Variables.MiTabla.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(";", r.ItemArray)).ToArray()))
+
+        Dim falta As String = Path.Combine(Path.GetTempPath(), "no-esta.csv")
+        File.Delete(falta)
+        Abrir(falta)
+        Assert.Contains(falta, x.Aceptar())
+        x.Esperar(Function() Variables.MiTabla.Rows.Count = 0 AndAlso x.P.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub GraficosDeCadaTabla()
+        File.WriteAllLines(fichero, {"Fecha;Color;Pulsador", "2025-03-15 08:00:00;1;2", "2025-03-15 09:00:00;1;1", "2025-03-16 10:00:00;3;1", "2025-03-17 11:00:00;0;4"})
+        x.Conectar()
+        Descargar()
+        Abrir(fichero)
+        x.Esperar(Function() x.P.DataGrid.DataSource Is Variables.MiTabla)
+        Dim curvas As Func(Of ZedGraph.CurveList) = Function() x.Ui(Function() x.P.Grafico.GraphPane.CurveList)
+
+        For Each caso In {(x.P.btGenerarGraficoLn, pulsaciones.Length), (x.P.btGenerarGraficoLn2, 4)}
+            x.Pulsar(caso.Item1)
+            Assert.IsType(Of ZedGraph.LineItem)(Assert.Single(curvas()))
+            Assert.Equal(caso.Item2, curvas()(0).Points.Count)
+        Next
+        For Each caso In {(x.P.btGenerarGraficoBr, pulsaciones.Length), (x.P.btGenerarGraficoBr2, 4)}
+            x.Pulsar(caso.Item1)
+            Assert.IsType(Of ZedGraph.BarItem)(Assert.Single(curvas()))
+            Assert.Equal(caso.Item2, curvas()(0).Points.Count)
+        Next
+        x.Pulsar(x.P.btGenerarGraficoCr)
+        Assert.Equal({"Pulsador Verde 9/45", "Pulsador Amarillo 9/45", "Pulsador Rojo 9/45", "Pulsador Blanco 9/45", "Pulsador Apagado 9/45"},
+                     curvas().Select(Function(c) c.Label.Text))
+        x.Pulsar(x.P.btGenerarGraficoCr2)
+        Assert.Equal({"Pulsador Verde 2/4", "Pulsador Amarillo 0/4", "Pulsador Rojo 1/4", "Pulsador Blanco 0/4", "Pulsador Apagado 1/4"},
+                     curvas().Select(Function(c) c.Label.Text))
+        Assert.All(curvas(), Sub(c) Assert.IsType(Of ZedGraph.PieItem)(c))
+    End Sub
+
+    <Fact>
+    Public Sub ExportarDataGridViewADataTableCopiaLasFilasODaUnaTablaNueva()
+        x.Ui(Sub()
+                 Dim grid As New DataGridView() With {.AllowUserToAddRows = False}
+                 grid.Columns.Add("Fecha", "Fecha")
+                 grid.Columns.Add("Color", "Color")
+                 grid.Rows.Add("2025-03-15 08:00:00", "1")
+                 grid.Rows.Add("2025-03-16 09:30:00", "3")
+                 Dim tabla As New DataTable()
+                 tabla.Columns.Add("A")
+                 tabla.Columns.Add("B")
+                 Principal.ExportarDataGridViewADataTable(grid, tabla)
+                 Assert.Equal({"2025-03-15 08:00:00;1", "2025-03-16 09:30:00;3"}, tabla.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(";", r.ItemArray)))
+
+                 Dim corta As New DataTable()
+                 corta.Columns.Add("A")
+                 Dim dada As DataTable = corta
+                 Principal.ExportarDataGridViewADataTable(grid, corta)
+                 Assert.NotSame(dada, corta)
+                 Assert.Equal(0, corta.Columns.Count + corta.Rows.Count)
+             End Sub)
+    End Sub
+
+End Class
