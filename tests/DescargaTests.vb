@@ -1,8 +1,6 @@
 <Collection("Programa")>
 Public Class DescargaTests
     Private ReadOnly x As Programa
-    ' The unit's press log, each line as the row it must give: date and time;colour;button.
-    Private ReadOnly pulsaciones As String() = File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pulsaciones.txt"))
 
     Public Sub New(ByVal programa As Programa)
         x = programa
@@ -16,50 +14,44 @@ Public Class DescargaTests
         Return x.Ui(Function() x.P.DataGrid2.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
     End Function
 
-    Private Sub Descargar(ByVal boton As Object)
-        x.Ui(Sub() x.P.txtDataReceived.Clear())
-        If TypeOf boton Is Button Then x.Pulsar(CType(boton, Button)) Else x.Pulsar(CType(boton, ToolStripItem))
-        x.Esperar(Function() x.P.txtDataReceived.Text.Contains("COMPLETO"), "for COMPLETO")
-    End Sub
-
     <Fact>
     Public Sub PedirDatosDassTraeElRegistroPaqueteAPaquete()
         x.Conectar()
         Dim antes As Double = Variables.CntRxBuffer
-        Descargar(x.P.PedirDatosDassMenu)
+        x.Descargar(x.P.PedirDatosDassMenu)
         Assert.True(x.Recibio("AA 00 06 01 00 00 55 55") AndAlso x.Recibio("AA 00 06 01 00 01 55 55"))
-        Assert.Equal(pulsaciones, Filas())
-        Assert.Equal(pulsaciones.Length, FechasEnLaTabla().Length)
+        Assert.Equal(x.Pulsaciones, Filas())
+        Assert.Equal(x.Pulsaciones.Length, FechasEnLaTabla().Length)
         Assert.Equal(New Integer() {1, 1}, x.Ui(Function() New Integer() {x.P.ProgressBar1.Value, x.P.ProgressBar1.Maximum}))
-        Assert.Equal((antes + 6 * pulsaciones.Length).ToString(), x.Ui(Function() x.P.txtCntDatos.Text))
+        Assert.Equal((antes + 6 * x.Pulsaciones.Length).ToString(), x.Ui(Function() x.P.txtCntDatos.Text))
     End Sub
 
     <Fact>
     Public Sub PedirDatosDeParametrosTraeElRegistro()
         x.Conectar()
         x.Pulsar(x.P.ConfigurarParametrosMenu)
-        Descargar(x.P.btnPedirDatos)
-        Assert.Equal(pulsaciones, Filas())
+        x.Descargar(x.P.btnPedirDatos)
+        Assert.Equal(x.Pulsaciones, Filas())
     End Sub
 
     <Fact>
     Public Sub ClearPoneElContadorACero()
         x.Conectar()
         x.Pulsar(x.P.ConfigurarParametrosMenu)
-        Descargar(x.P.btnPedirDatos)
+        x.Descargar(x.P.btnPedirDatos)
         x.Pulsar(x.P.btclearcnt)
-        Descargar(x.P.btnPedirDatos)
-        Assert.Equal((6 * pulsaciones.Length).ToString(), x.Ui(Function() x.P.txtCntDatos.Text))
+        x.Descargar(x.P.btnPedirDatos)
+        Assert.Equal((6 * x.Pulsaciones.Length).ToString(), x.Ui(Function() x.P.txtCntDatos.Text))
     End Sub
 
     <Fact>
     Public Sub ActualizarTablaLaMuestraPorFecha()
         x.Conectar()
-        Descargar(x.P.PedirDatosDassMenu)
+        x.Descargar(x.P.PedirDatosDassMenu)
         x.Ui(Sub() x.P.DataGrid2.DataSource = Nothing)
         x.Pulsar(x.P.ConfigurarParametrosMenu)
         x.Pulsar(x.P.actualizargrid)
-        Assert.Equal(pulsaciones.Select(Function(l) l.Split(";"c)(0)).OrderBy(Function(f) f), FechasEnLaTabla())
+        Assert.Equal(x.Pulsaciones.Select(Function(l) l.Split(";"c)(0)).OrderBy(Function(f) f), FechasEnLaTabla())
     End Sub
 
     <Fact>
@@ -82,7 +74,7 @@ Public Class DescargaTests
             borrar()
             x.Esperar(Function() x.Recibio("AA 00 06 02 55 55"), "for the erase at the unit")
             Thread.Sleep(300) ' as a user would: an answer that comes with the next one is lost
-            Descargar(x.P.PedirDatosDassMenu)
+            x.Descargar(x.P.PedirDatosDassMenu)
             Assert.Empty(Filas())
         Next
     End Sub

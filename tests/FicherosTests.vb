@@ -1,17 +1,10 @@
 <Collection("Programa")>
 Public Class FicherosTests
     Private ReadOnly x As Programa
-    Private ReadOnly pulsaciones As String() = File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pulsaciones.txt"))
     Private ReadOnly fichero As String = Path.Combine(Path.GetTempPath(), "fichero.csv")
 
     Public Sub New(ByVal programa As Programa)
         x = programa
-    End Sub
-
-    Private Sub Descargar()
-        x.Ui(Sub() x.P.txtDataReceived.Clear())
-        x.Pulsar(x.P.PedirDatosDassMenu)
-        x.Esperar(Function() x.P.txtDataReceived.Text.Contains("COMPLETO"), "for COMPLETO")
     End Sub
 
     Private Sub Abrir(ByVal ruta As String)
@@ -23,13 +16,13 @@ Public Class FicherosTests
     Public Sub GenerarCsvGuardaLaTablaDelEquipo()
         File.Delete(fichero)
         x.Conectar()
-        Descargar()
+        x.Descargar(x.P.PedirDatosDassMenu)
         x.PulsarSinEsperar(x.P.GenerarArchivoMenu)
         x.ElegirFichero(fichero)
         ' The grid's row for a new entry has no values: the export shows that error after the rows.
         x.Aceptar()
-        x.Esperar(Function() File.Exists(fichero) AndAlso File.ReadAllLines(fichero).Length = pulsaciones.Length + 1, "for the file")
-        Assert.Equal({"Fecha;Color;Pulsador"}.Concat(pulsaciones.OrderBy(Function(l) l)), File.ReadAllLines(fichero))
+        x.Esperar(Function() File.Exists(fichero) AndAlso File.ReadAllLines(fichero).Length = x.Pulsaciones.Length + 1, "for the file")
+        Assert.Equal({"Fecha;Color;Pulsador"}.Concat(x.Pulsaciones.OrderBy(Function(l) l)), File.ReadAllLines(fichero))
     End Sub
 
     <Fact>
@@ -52,17 +45,17 @@ Public Class FicherosTests
     Public Sub GraficosDeCadaTabla()
         File.WriteAllLines(fichero, {"Fecha;Color;Pulsador", "2025-03-15 08:00:00;1;2", "2025-03-15 09:00:00;1;1", "2025-03-16 10:00:00;3;1", "2025-03-17 11:00:00;0;4"})
         x.Conectar()
-        Descargar()
+        x.Descargar(x.P.PedirDatosDassMenu)
         Abrir(fichero)
         x.Esperar(Function() x.P.DataGrid.DataSource Is Variables.MiTabla)
         Dim curvas As Func(Of ZedGraph.CurveList) = Function() x.Ui(Function() x.P.Grafico.GraphPane.CurveList)
 
-        For Each caso In {(x.P.btGenerarGraficoLn, pulsaciones.Length), (x.P.btGenerarGraficoLn2, 4)}
+        For Each caso In {(x.P.btGenerarGraficoLn, x.Pulsaciones.Length), (x.P.btGenerarGraficoLn2, 4)}
             x.Pulsar(caso.Item1)
             Assert.IsType(Of ZedGraph.LineItem)(Assert.Single(curvas()))
             Assert.Equal(caso.Item2, curvas()(0).Points.Count)
         Next
-        For Each caso In {(x.P.btGenerarGraficoBr, pulsaciones.Length), (x.P.btGenerarGraficoBr2, 4)}
+        For Each caso In {(x.P.btGenerarGraficoBr, x.Pulsaciones.Length), (x.P.btGenerarGraficoBr2, 4)}
             x.Pulsar(caso.Item1)
             Assert.IsType(Of ZedGraph.BarItem)(Assert.Single(curvas()))
             Assert.Equal(caso.Item2, curvas()(0).Points.Count)

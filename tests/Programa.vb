@@ -12,6 +12,8 @@ Public Class Programa
     Public ReadOnly P As Principal
     ' The login panel and the five menus of the top bar, as the program showed them at its start.
     Public ReadOnly Inicio As Boolean()
+    ' The unit's press log, each line as the row it must give: date and time;colour;button.
+    Public ReadOnly Pulsaciones As String() = File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pulsaciones.txt"))
     Private dispositivo As Process
     Private ReadOnly recibido As New List(Of String)
 
@@ -152,6 +154,13 @@ Public Class Programa
         Ui(Sub() P.SelPuertoMenu.SelectedItem = Puerto)
         Pulsar(P.ConectarMenu)
         Esperar(Function() P.SerialPort1.IsOpen, "for the connection")
+    End Sub
+
+    ' Downloads the unit's log with the menu item or button given, up to COMPLETO.
+    Public Sub Descargar(ByVal boton As Object)
+        Ui(Sub() P.txtDataReceived.Clear())
+        If TypeOf boton Is Button Then Pulsar(CType(boton, Button)) Else Pulsar(CType(boton, ToolStripItem))
+        Esperar(Function() P.txtDataReceived.Text.Contains("COMPLETO"), "for COMPLETO")
     End Sub
 
     ' Whether DassDevice printed a line holding this text (the frames it got, in hex).

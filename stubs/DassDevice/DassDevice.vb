@@ -1,7 +1,8 @@
 ' Stand-in for the DASS unit on the serial line. It makes a pseudo-terminal, links it at the port
 ' name given on its command line, and answers the program's commands from its own state: a clock,
 ' parameters by id, the train id, the lamp configuration, a firmware version and a log of button
-' presses read from a file (one press a line: yyyy-MM-dd HH:mm:ss;colour;button).
+' presses read from a file (one press a line: yyyy-MM-dd HH:mm:ss;colour;button). It prints in hex
+' each lot of bytes it gets, once it has answered them.
 ' Usage: mono DassDevice.exe PORT LOGFILE VERSION
 Module DassDevice
 
