@@ -2,7 +2,7 @@
 ' raises DataReceived). It runs the program's own entry point in this process and, from a thread of
 ' its own, raises DataReceived through SerialPort's non-public OnDataReceived whenever a SerialPort
 ' held by an open form is open with bytes waiting. It changes nothing else.
-' Usage: mono SerialEvents.exe PROGRAM.exe [ARGUMENTS]
+' Usage: mono SerialEvents.exe PROGRAM.exe
 Public Module SerialEvents
 
     <STAThread()>
@@ -10,12 +10,7 @@ Public Module SerialEvents
         Dim vigia As New Thread(AddressOf Vigilar)
         vigia.IsBackground = True
         vigia.Start()
-        Dim entrada As MethodInfo = Assembly.LoadFrom(args(0)).EntryPoint
-        If entrada.GetParameters().Length = 0 Then
-            entrada.Invoke(Nothing, Nothing)
-        Else
-            entrada.Invoke(Nothing, New Object() {args.Skip(1).ToArray()})
-        End If
+        Assembly.LoadFrom(args(0)).EntryPoint.Invoke(Nothing, Nothing)
     End Sub
 
     Private Sub Vigilar()
@@ -27,7 +22,7 @@ Public Module SerialEvents
 
     ' Raises DataReceived once on each open port of an open form that has bytes waiting, on the
     ' calling thread, and returns when the handlers have.
-    Public Sub AvisarPuertos()
+    Private Sub AvisarPuertos()
         Dim formularios As Form()
         Try
             formularios = Application.OpenForms.Cast(Of Form)().ToArray()
