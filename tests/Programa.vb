@@ -74,11 +74,11 @@ Public Class Programa
         Loop
     End Sub
 
-    ' The open form of type T, once it shows.
-    Public Function Dialogo(Of T As Form)() As T
+    ' The open form of type T, once it shows; with soloModal, only a modal one.
+    Public Function Dialogo(Of T As Form)(Optional ByVal soloModal As Boolean = False) As T
         Dim formulario As T = Nothing
         Esperar(Function()
-                    formulario = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                    formulario = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (f.Modal OrElse Not soloModal))
                     Return formulario IsNot Nothing
                 End Function, GetType(T).Name)
         Return formulario
@@ -86,12 +86,7 @@ Public Class Programa
 
     ' The modal window that is open over the program: a file dialog or a message box.
     Public Function Modal() As Form
-        Dim ventana As Form = Nothing
-        Esperar(Function()
-                    ventana = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                    Return ventana IsNot Nothing
-                End Function, "for a dialog")
-        Return ventana
+        Return Dialogo(Of Form)(True)
     End Function
 
     ' Types the path into the file dialog that is open and accepts it.

@@ -31,10 +31,11 @@ Public Module SerialEvents
         End Try
         For Each formulario As Form In formularios
             For Each campo As FieldInfo In formulario.GetType().GetFields(BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
-                If campo.FieldType Is GetType(SerialPort) AndAlso ConDatos(CType(campo.GetValue(formulario), SerialPort)) Then
+                Dim puerto As SerialPort = TryCast(campo.GetValue(formulario), SerialPort)
+                If ConDatos(puerto) Then
                     Dim argumentos As Object = Activator.CreateInstance(GetType(SerialDataReceivedEventArgs), BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Object() {SerialData.Chars}, Nothing)
                     Try
-                        GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {GetType(SerialDataReceivedEventArgs)}, Nothing).Invoke(campo.GetValue(formulario), New Object() {argumentos})
+                        GetType(SerialPort).GetMethod("OnDataReceived", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, New Type() {GetType(SerialDataReceivedEventArgs)}, Nothing).Invoke(puerto, New Object() {argumentos})
                     Catch ex As TargetInvocationException
                         Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
                     End Try
