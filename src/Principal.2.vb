@@ -210,7 +210,9 @@ Partial Public Class Principal
         ' InvokeRequired required compares the thread ID of the
         ' calling thread to the thread ID of the creating thread.
         ' If these threads are different, it returns true.
-        If Me.txtDataReceived.InvokeRequired Then
+        ' The form is asked, not a box of the Parametros screen: under Mono a box whose window was
+        ' never made answers False even on another thread.
+        If Me.InvokeRequired Then
             Dim d As New SetTextCallback(AddressOf SetText)
             ' Invoke is synchronous, so the serial thread waits here until the UI update is done.
             Me.Invoke(d, New Object() {[text], [text2]})
@@ -264,7 +266,8 @@ Partial Public Class Principal
         ' InvokeRequired required compares the thread ID of the
         ' calling thread to the thread ID of the creating thread.
         ' If these threads are different, it returns true.
-        If Me.txtDataReceived.InvokeRequired Then
+        ' The form is asked, as in SetText.
+        If Me.InvokeRequired Then
             Dim d As New SetFechaCallback(AddressOf SetFecha)
             Me.Invoke(d, New Object() {[yeard], [month], [day], [hour], [minute], [second]})
         Else
@@ -287,7 +290,8 @@ Partial Public Class Principal
         ' InvokeRequired required compares the thread ID of the
         ' calling thread to the thread ID of the creating thread.
         ' If these threads are different, it returns true.
-        If Me.txtDataReceived.InvokeRequired Then
+        ' The form is asked, as in SetText.
+        If Me.InvokeRequired Then
             Dim d As New SetConfigLampCallback(AddressOf SetConfigLamp)
             Me.Invoke(d, New Object() {Color1Lamp1, Color2Lamp1, configLamp1, Color1Lamp2, Color2Lamp2, configLamp2, Color1Lamp3, Color2Lamp3, configLamp3, Color1Lamp4, Color2Lamp4, configLamp4})
         Else
@@ -317,7 +321,8 @@ Partial Public Class Principal
         ' InvokeRequired required compares the thread ID of the
         ' calling thread to the thread ID of the creating thread.
         ' If these threads are different, it returns true.
-        If Me.txtDataReceived.InvokeRequired Then
+        ' The form is asked, as in SetText.
+        If Me.InvokeRequired Then
             Dim d As New SetParametroCallback(AddressOf SetParametro)
             Me.Invoke(d, New Object() {IdParametro, ValorParametro})
         Else
@@ -335,7 +340,8 @@ Partial Public Class Principal
         ' calling thread to the thread ID of the creating thread.
         ' If these threads are different, it returns true.
 
-        If Me.txtIdTren.InvokeRequired Then
+        ' The form is asked, as in SetText.
+        If Me.InvokeRequired Then
 
 
             Dim d As New SetIDTrenCallback(AddressOf SetIDTren)

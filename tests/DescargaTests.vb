@@ -10,10 +10,6 @@ Public Class DescargaTests
         Return x.Ui(Function() Variables.MiTablaTemp.Rows.Cast(Of DataRow)().Select(Function(r) String.Join(";", r.ItemArray)).ToArray())
     End Function
 
-    Private Function FechasEnLaTabla() As String()
-        Return x.Ui(Function() x.P.DataGrid2.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)).ToArray())
-    End Function
-
     <Fact>
     Public Sub PedirDatosDassTraeElRegistroPaqueteAPaquete()
         x.Conectar()
@@ -21,9 +17,18 @@ Public Class DescargaTests
         x.Descargar(x.P.PedirDatosDassMenu)
         Assert.True(x.Recibio("AA 00 06 01 00 00 55 55") AndAlso x.Recibio("AA 00 06 01 00 01 55 55"))
         Assert.Equal(x.Pulsaciones, Filas())
-        Assert.Equal(x.Pulsaciones.Length, FechasEnLaTabla().Length)
+        Assert.Equal(x.Pulsaciones.Length, x.TablaDelEquipo().Length)
         Assert.Equal(New Integer() {1, 1}, x.Ui(Function() New Integer() {x.P.ProgressBar1.Value, x.P.ProgressBar1.Maximum}))
         Assert.Equal((antes + 6 * x.Pulsaciones.Length).ToString(), x.Ui(Function() x.P.txtCntDatos.Text))
+    End Sub
+
+    ' Under Mono a box of a screen never shown answered False to InvokeRequired: the rows were bound
+    ' on the serial thread while the form painted them, and the program ended.
+    <Fact>
+    Public Sub LaPrimeraDescargaEnlazaLaTablaEnElHiloDelFormulario()
+        Assert.Equal(x.Pulsaciones.OrderBy(Function(l) l), x.PrimeraDescarga)
+        Assert.True(x.EnlazadaEnSuHilo)
+        Assert.True(x.Ui(Function() x.P.Visible))
     End Sub
 
     <Fact>
@@ -51,7 +56,7 @@ Public Class DescargaTests
         x.Ui(Sub() x.P.DataGrid2.DataSource = Nothing)
         x.Pulsar(x.P.ConfigurarParametrosMenu)
         x.Pulsar(x.P.actualizargrid)
-        Assert.Equal(x.Pulsaciones.Select(Function(l) l.Split(";"c)(0)).OrderBy(Function(f) f), FechasEnLaTabla())
+        Assert.Equal(x.Pulsaciones.OrderBy(Function(l) l), x.TablaDelEquipo())
     End Sub
 
     <Fact>

@@ -14,6 +14,10 @@ Public Class Programa
     Public ReadOnly Inicio As Boolean()
     ' The unit's press log, each line as the row it must give: date and time;colour;button.
     Public ReadOnly Pulsaciones As String() = File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "pulsaciones.txt"))
+    ' The first download of the run, right after the start, before any screen but Grafico showed:
+    ' the rows DataGrid2 then showed, and whether DataGrid2 was bound only on the form's thread.
+    Public ReadOnly PrimeraDescarga As String()
+    Public ReadOnly EnlazadaEnSuHilo As Boolean
     Private dispositivo As Process
     Private ReadOnly recibido As New List(Of String)
 
@@ -31,6 +35,14 @@ Public Class Programa
         End While
         Esperar(Function() P.Visible)
         Inicio = Ui(Function() New Boolean() {P.PanelLogueo.Visible, P.ConexionMenu.Enabled, P.DatosMenu.Enabled, P.GraficoMenu.Enabled, P.ConfigurarMenu.Enabled, P.FirmwareMenu.Enabled})
+        Conectar()
+        Dim enSuHilo As Boolean = True
+        Dim enlace As EventHandler = Sub() enSuHilo = enSuHilo AndAlso Not P.InvokeRequired
+        AddHandler P.DataGrid2.DataSourceChanged, enlace
+        Descargar(P.PedirDatosDassMenu)
+        RemoveHandler P.DataGrid2.DataSourceChanged, enlace
+        EnlazadaEnSuHilo = enSuHilo
+        PrimeraDescarga = TablaDelEquipo()
     End Sub
 
     ' Runs on the program's own thread; a window left open there fails the test instead of hanging it.
@@ -157,6 +169,11 @@ Public Class Programa
         If TypeOf boton Is Button Then Pulsar(CType(boton, Button)) Else Pulsar(CType(boton, ToolStripItem))
         Esperar(Function() P.txtDataReceived.Text.Contains("COMPLETO"), "for COMPLETO")
     End Sub
+
+    ' The rows that Tabla de Datos Dass (DataGrid2) shows, each as date and time;colour;button.
+    Public Function TablaDelEquipo() As String()
+        Return Ui(Function() P.DataGrid2.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join(";", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value))).ToArray())
+    End Function
 
     ' Whether DassDevice printed a line holding this text (the frames it got, in hex).
     Public Function Recibio(ByVal texto As String) As Boolean
