@@ -524,6 +524,11 @@ Partial Public Class Principal
         Me.PanelLogueo.Size = New System.Drawing.Size(1280, 640)
         Me.PanelLogueo.Visible = True
 
+        ' ZedGraphControl makes its window before the designer puts it in PanelGrafico; Mono leaves
+        ' that window outside the form, so it is put back once the panel has its own.
+        Me.PanelGrafico.Controls.Remove(Me.Grafico)
+        Me.PanelGrafico.Controls.Add(Me.Grafico)
+
         ' These columns must exist before the first data packet adds rows.
         Variables.MiTablaTemp.Columns.Add(New DataColumn("Fecha"))
         Variables.MiTablaTemp.Columns.Add(New DataColumn("Color"))

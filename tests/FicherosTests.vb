@@ -12,6 +12,22 @@ Public Class FicherosTests
         x.ElegirFichero(ruta)
     End Sub
 
+    ' The share of the screen where Grafico stands in PanelGrafico that shows the bare panel's colour.
+    Private Function PanelDesnudo() As Double
+        Return x.Ui(Function()
+                        x.P.Refresh()
+                        Dim zona As Rectangle = x.P.PanelGrafico.RectangleToScreen(x.P.Grafico.Bounds)
+                        Using captura As New Bitmap(zona.Width, zona.Height)
+                            Using g As Graphics = Graphics.FromImage(captura)
+                                g.CopyFromScreen(zona.Location, Point.Empty, zona.Size)
+                            End Using
+                            Dim puntos = From px In Enumerable.Range(0, zona.Width \ 5) From py In Enumerable.Range(0, zona.Height \ 5)
+                                         Select captura.GetPixel(px * 5, py * 5).ToArgb()
+                            Return puntos.Count(Function(c) c = x.P.PanelGrafico.BackColor.ToArgb()) / puntos.Count()
+                        End Using
+                    End Function)
+    End Function
+
     <Fact>
     Public Sub GenerarCsvGuardaLaTablaDelEquipo()
         File.Delete(fichero)
@@ -55,6 +71,8 @@ Public Class FicherosTests
             Assert.IsType(Of ZedGraph.LineItem)(Assert.Single(curvas()))
             Assert.Equal(caso.Item2, curvas()(0).Points.Count)
         Next
+        ' Under Mono the chart's window stayed outside the form unless Form1_Load moved it back in.
+        Assert.InRange(PanelDesnudo(), 0.0, 0.5)
         For Each caso In {(x.P.btGenerarGraficoBr, x.Pulsaciones.Length), (x.P.btGenerarGraficoBr2, 4)}
             x.Pulsar(caso.Item1)
             Assert.IsType(Of ZedGraph.BarItem)(Assert.Single(curvas()))
