@@ -61,6 +61,7 @@ Public Class FicherosTests
     Public Sub GraficosDeCadaTabla()
         File.WriteAllLines(fichero, {"Fecha;Color;Pulsador", "2025-03-15 08:00:00;1;2", "2025-03-15 09:00:00;1;1", "2025-03-16 10:00:00;3;1", "2025-03-17 11:00:00;0;4"})
         x.Conectar()
+        x.Pulsar(x.P.GraficoMenu) ' login shows PanelGrafico, but leaves a screen another test showed above it
         x.Descargar(x.P.PedirDatosDassMenu)
         Abrir(fichero)
         x.Esperar(Function() x.P.DataGrid.DataSource Is Variables.MiTabla)
