@@ -8,12 +8,15 @@ Partial Public Class Principal
         ' on the counts checked equal above.
         Dim intcount As Integer = 0      ' Count of COM ports in ComListBox
         Dim boolChanges As Boolean = False   ' Flag tracking changes to the COM port list
+        ' Read once for both the count and the names: a port that came between two readings
+        ' would be looked up past the end of the list.
+        Dim strPortNames As String() = System.IO.Ports.SerialPort.GetPortNames
 
         ' Compare the number of COM ports between the system and ComListBox
-        If SelPuertoMenu.Items.Count = System.IO.Ports.SerialPort.GetPortNames.Length Then
+        If SelPuertoMenu.Items.Count = strPortNames.Length Then
             ' The number of items in the list is equal the number of COM ports in the system
             ' Compare the items in the list now with what is currently connected.
-            For Each key As String In System.IO.Ports.SerialPort.GetPortNames
+            For Each key As String In strPortNames
                 ' Compare each item in the list to help future proof against COM port swapping
                 If (SelPuertoMenu.Items(intcount).Equals(key) = False) Then
                     ' Mark a change if a new COM port name is detected

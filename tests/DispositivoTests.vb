@@ -24,6 +24,26 @@ Public Class DispositivoTests
         Assert.Equal(Color.Red, x.Ui(Function() x.P.EstadoMenu.BackColor))
     End Sub
 
+    ' Ports that come and go while Timer1 lists them: the list follows them, and the program
+    ' goes on answering.
+    <Fact>
+    Public Sub LaListaDePuertosSigueALosQueVanYVienen()
+        Const otro As String = "/dev/ttyUSB7"
+        Try
+            Dim limite As DateTime = DateTime.Now.AddSeconds(2)
+            While DateTime.Now < limite
+                File.WriteAllText(otro, "")
+                File.Delete(otro)
+            End While
+            File.WriteAllText(otro, "")
+            x.Esperar(Function() x.P.SelPuertoMenu.Items.Contains(otro), "for the new port")
+            File.Delete(otro)
+            x.Esperar(Function() Not x.P.SelPuertoMenu.Items.Contains(otro), "for the port to go")
+        Finally
+            File.Delete(otro)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub PedirFechaMuestraElRelojDelEquipo()
         x.Conectar()
