@@ -334,6 +334,8 @@ Partial Public Class Principal
         Linea = ""
         Try
             For Each row As DataGridViewRow In dt.Rows
+                ' The grid's row for a new entry holds no data and is not exported.
+                If row.IsNewRow Then Continue For
                 FirstColum = True
                 For Each Celda As DataGridViewColumn In dt.Columns
                     If Not FirstColum Then Linea = Linea & Separador
@@ -634,6 +636,8 @@ Partial Public Class Principal
 
             '//tabla toda
             For Each FilaGrid As DataGridViewRow In miDataGrid.Rows
+                ' The grid's row for a new entry holds no data and is not copied.
+                If FilaGrid.IsNewRow Then Continue For
                 miDataRow = Tabla.NewRow()
                 '//columnas una a una
                 For c = 0 To Columnas - 1

@@ -35,9 +35,9 @@ Public Class FicherosTests
         x.Descargar(x.P.PedirDatosDassMenu)
         x.PulsarSinEsperar(x.P.GenerarArchivoMenu)
         x.ElegirFichero(fichero)
-        ' The grid's row for a new entry has no values: the export shows that error after the rows.
-        x.Aceptar()
-        x.Esperar(Function() File.Exists(fichero) AndAlso File.ReadAllLines(fichero).Length = x.Pulsaciones.Length + 1, "for the file")
+        x.Esperar(Function() File.Exists(fichero), "for the file")
+        ' The grid's row for a new entry is not exported: the save ends with no message box.
+        Assert.Empty(x.Ui(Function() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.Modal).Select(Function(f) f.Text).ToArray()))
         Assert.Equal({"Fecha;Color;Pulsador"}.Concat(x.Pulsaciones.OrderBy(Function(l) l)), File.ReadAllLines(fichero))
     End Sub
 
@@ -91,7 +91,7 @@ Public Class FicherosTests
     <Fact>
     Public Sub ExportarDataGridViewADataTableCopiaLasFilasODaUnaTablaNueva()
         x.Ui(Sub()
-                 Dim grid As New DataGridView() With {.AllowUserToAddRows = False}
+                 Dim grid As New DataGridView() ' with its row for a new entry
                  grid.Columns.Add("Fecha", "Fecha")
                  grid.Columns.Add("Color", "Color")
                  grid.Rows.Add("2025-03-15 08:00:00", "1")
