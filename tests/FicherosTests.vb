@@ -35,7 +35,6 @@ Public Class FicherosTests
         x.Descargar(x.P.PedirDatosDassMenu)
         x.PulsarSinEsperar(x.P.GenerarArchivoMenu)
         x.ElegirFichero(fichero)
-        x.Esperar(Function() File.Exists(fichero), "for the file")
         ' The grid's row for a new entry is not exported: the save ends with no message box.
         Assert.Empty(x.Ui(Function() Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.Modal).Select(Function(f) f.Text).ToArray()))
         Assert.Equal({"Fecha;Color;Pulsador"}.Concat(x.Pulsaciones.OrderBy(Function(l) l)), File.ReadAllLines(fichero))

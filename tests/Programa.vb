@@ -101,13 +101,15 @@ Public Class Programa
         Return Dialogo(Of Form)(True)
     End Function
 
-    ' Types the path into the file dialog that is open and accepts it.
+    ' Types the path into the file dialog that is open and accepts it. Mono's dialog still runs
+    ' a call or two after the click: this returns once it has closed.
     Public Sub ElegirFichero(ByVal ruta As String)
         Dim dialogo As Form = Modal()
         Ui(Sub()
                dialogo.ActiveControl.Text = ruta
                dialogo.AcceptButton.PerformClick()
            End Sub)
+        Esperar(Function() Not dialogo.Visible, "for the file dialog to close")
     End Sub
 
     ' Closes the message box that is open and gives back the texts it holds.
