@@ -71,10 +71,11 @@ Partial Public Class Principal
                     Dim DiaMes As Byte = RxBuffer(myindex_payload * 6 + 9) And &H7F
 
                     ' Hour is the top 5 bits. Minute is the low 3 bits shifted up three, plus the
-                    ' top 3 bits of the next byte. &H62, &HA0 gives 12:21.
+                    ' top 3 bits of the next byte. &H62, &HA0 gives 12:21. Second is the low 5 bits
+                    ' shifted up one, plus the top bit of the next byte.
                     Dim HoraDia As Byte = RxBuffer(myindex_payload * 6 + 10) >> 3
                     Dim Minuto As Byte = ((RxBuffer(myindex_payload * 6 + 10) And &H7) << 3) + (RxBuffer(myindex_payload * 6 + 11) >> 5)
-                    Dim SegundoHora As Byte = (RxBuffer(myindex_payload * 6 + 11) And &H7) + (RxBuffer(myindex_payload * 6 + 12) >> 7)
+                    Dim SegundoHora As Byte = ((RxBuffer(myindex_payload * 6 + 11) And &H1F) << 1) + (RxBuffer(myindex_payload * 6 + 12) >> 7)
 
                     ' Variables que guardan Ean y Pulsador
                     Dim Ean As Byte = (RxBuffer(myindex_payload * 6 + 12) And &H70) >> 4

@@ -160,21 +160,18 @@ Module DassDevice
     End Sub
 
     ' The six bytes of a press, laid out as SerialPort1_DataReceived decodes them: year 5 bits,
-    ' month 4, day 7, hour 5, minute 6; the second is the low 3 bits of the fourth byte plus the top
-    ' bit of the fifth, so only 0 to 8 can be carried; then colour 3 bits and button 3 bits.
+    ' month 4, day 7, hour 5, minute 6, second 6, colour 3 and button 3, then a bit and a byte unused.
     Private Function Registro(ByVal linea As String) As Byte()
         Dim campos As String() = linea.Split(";"c)
         Dim f As DateTime = DateTime.ParseExact(campos(0).Trim(), "yyyy-MM-dd HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
         Dim color As Integer = CInt(campos(1))
         Dim boton As Integer = CInt(campos(2))
-        If f.Second > 8 Then Throw New FormatException("second above 8 cannot be sent: " & linea)
-        Dim segundoBajo As Integer = Math.Min(f.Second, 7)
         Return New Byte() {
             CByte(((f.Year - 2000) << 3) Or (f.Month >> 1)),
             CByte(((f.Month And 1) << 7) Or f.Day),
             CByte((f.Hour << 3) Or (f.Minute >> 3)),
-            CByte(((f.Minute And 7) << 5) Or segundoBajo),
-            CByte(((f.Second - segundoBajo) << 7) Or (color << 4) Or (boton << 1)),
+            CByte(((f.Minute And 7) << 5) Or (f.Second >> 1)),
+            CByte(((f.Second And 1) << 7) Or (color << 4) Or (boton << 1)),
             0}
     End Function
 
