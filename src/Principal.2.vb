@@ -401,13 +401,13 @@ Partial Public Class Principal
 
     Private Sub PedirDatos(ByVal e As System.EventArgs)
 
-        Dim Trama(8) As Byte
+        Dim Trama(7) As Byte
 
         Trama(0) = &HAA     'START BYTE
 
         Trama(1) = 0        'SOURCE
 
-        Trama(2) = 6        'LENGTH
+        Trama(2) = 8        'LENGTH
 
         Trama(3) = 1        'COMMAND
 
@@ -437,7 +437,7 @@ Partial Public Class Principal
 
         Dim mystring As String = "hola"
         Dim myStringBuilder As New StringBuilder()
-        Dim Trama(6) As Byte
+        Dim Trama(5) As Byte
 
         Trama(0) = &HAA     'START BYTE
 
@@ -460,7 +460,7 @@ Partial Public Class Principal
 
     Private Sub BtModificarFecha_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtModificarFecha.Click
 
-        Dim Trama(12) As Byte
+        Dim Trama(11) As Byte
 
         ' The year goes as an offset from 2000 in one byte, so 2024 is sent as 24.
         Variables.intYear = DatePicker1.Value.Year - 2000
@@ -477,7 +477,7 @@ Partial Public Class Principal
 
         Trama(1) = 0        'SOURCE
 
-        Trama(2) = 6        'LENGTH
+        Trama(2) = 12       'LENGTH
 
         Trama(3) = 4        'COMMAND
 
@@ -543,7 +543,7 @@ Partial Public Class Principal
         ' Non-numeric text throws here. CByte below also throws for values outside 0 to 255.
         Variables.intIdParametro = txtIdParametro.Text
 
-        Dim Trama(7) As Byte
+        Dim Trama(6) As Byte
 
         Trama(0) = &HAA     'START BYTE
 
@@ -601,7 +601,7 @@ Partial Public Class Principal
 
     Private Sub BtLeerConfLamp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtLeerConfLamp.Click
 
-        Dim Trama(6) As Byte
+        Dim Trama(5) As Byte
 
         Trama(0) = &HAA     'START BYTE
 
@@ -622,7 +622,7 @@ Partial Public Class Principal
     End Sub
 
     Private Sub BtConfigLamparas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtModificarConfLamp.Click
-        Dim Trama(18) As Byte
+        Dim Trama(17) As Byte
 
         Trama(0) = &HAA     'START BYTE
 

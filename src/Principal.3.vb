@@ -654,9 +654,8 @@ Partial Public Class Principal
     End Sub
 
     Private Sub btPedirIDtren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPedirIDtren.Click
-        ' A VB array declared with bound 6 has seven elements, so seven bytes are written and the
-        ' last one stays zero.
-        Dim CommandoComprobarConeccion(6) As Byte
+        ' A VB array bound is an upper index, so bound 5 gives the six bytes of the frame.
+        Dim CommandoComprobarConeccion(5) As Byte
 
         CommandoComprobarConeccion(0) = &HAA
         CommandoComprobarConeccion(1) = &H0
@@ -679,7 +678,7 @@ Partial Public Class Principal
     ''' </summary>
     Private Sub btBorrarEEPROM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBorrarEEPROM.Click
 
-        Dim CommandoBorrarRam(6) As Byte
+        Dim CommandoBorrarRam(5) As Byte
         CommandoBorrarRam(0) = &HAA
         CommandoBorrarRam(1) = &H0
         CommandoBorrarRam(2) = &H6
@@ -697,7 +696,7 @@ Partial Public Class Principal
     End Sub
 
     Private Sub btModificarIDtrenParametro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btModificarIDtrenParametro.Click
-        Dim Commando(14) As Byte
+        Dim Commando(13) As Byte
         Commando(0) = &HAA
         Commando(1) = &H0
         Commando(2) = &HE
@@ -755,7 +754,7 @@ Partial Public Class Principal
 
     Private Sub ActualizarFirmwareToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActualizarFirmwareToolStripMenuItem.Click
 
-        Dim CommandoFirmware(6) As Byte
+        Dim CommandoFirmware(5) As Byte
         Dim actual As String
         CommandoFirmware(0) = &HAA
         CommandoFirmware(1) = &H0
@@ -785,7 +784,7 @@ Partial Public Class Principal
 
     Private Sub ComprobarVersionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComprobarVersionToolStripMenuItem.Click
 
-        Dim CommandoComprobarConeccion(6) As Byte
+        Dim CommandoComprobarConeccion(5) As Byte
 
         CommandoComprobarConeccion(0) = &HAA
         CommandoComprobarConeccion(1) = &H0
@@ -820,7 +819,7 @@ Partial Public Class Principal
 
     Private Sub BorrarDatosDassToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BorrarDatosDassMenu.Click
 
-        Dim Commando(6) As Byte
+        Dim Commando(5) As Byte
         Commando(0) = &HAA
         Commando(1) = &H0
         Commando(2) = &H6

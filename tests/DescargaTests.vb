@@ -15,7 +15,7 @@ Public Class DescargaTests
         x.Conectar()
         Dim antes As Double = Variables.CntRxBuffer
         x.Descargar(x.P.PedirDatosDassMenu)
-        Assert.True(x.Recibio("AA 00 06 01 00 00 55 55") AndAlso x.Recibio("AA 00 06 01 00 01 55 55"))
+        Assert.True(x.Recibio("AA 00 08 01 00 00 55 55") AndAlso x.Recibio("AA 00 08 01 00 01 55 55"))
         Assert.Equal(x.Pulsaciones, Filas())
         Assert.Equal(x.Pulsaciones.Length, x.TablaDelEquipo().Length)
         Assert.Equal(New Integer() {1, 1}, x.Ui(Function() New Integer() {x.P.ProgressBar1.Value, x.P.ProgressBar1.Maximum}))

@@ -87,7 +87,8 @@ Module DassDevice
     End Function
 
     ' Takes each whole frame AA, 00, length, command, arguments, 55, 55 from the front of the
-    ' bytes received; other bytes before a frame (such as the extra 00 of some frames) are dropped.
+    ' bytes received; a frame whose length byte is not its own length, and other bytes before a
+    ' frame, are dropped.
     Private Sub Atender(ByVal recibido As List(Of Byte))
         Do
             While recibido.Count > 0 AndAlso recibido(0) <> &HAA
@@ -99,6 +100,10 @@ Module DassDevice
                 Continue Do
             End If
             Dim largo As Integer = 4 + Argumentos(recibido(3)) + 2
+            If recibido(2) <> largo Then
+                recibido.RemoveAt(0)
+                Continue Do
+            End If
             If recibido.Count < largo Then Return
             Responder(recibido(3), recibido.GetRange(4, largo - 6).ToArray())
             recibido.RemoveRange(0, largo)
