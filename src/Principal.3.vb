@@ -839,9 +839,10 @@ Partial Public Class Principal
 
     Private Sub btLogin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btLogin.Click
         ' Each account sets its own flag, and connecting enables menus by those flags. Login
-        ' leaves download and erase disabled until a connection is made.
+        ' leaves download and erase disabled until a connection is made. The passwords are
+        ' settings of the program's .config file; a missing one lets nobody in.
         If txtUsuario.Text = "u1" Then
-            If mtxtPassword.Text = "1234" Then
+            If String.Equals(mtxtPassword.Text, ConfigurationManager.AppSettings("ClaveU1")) Then
                 Logeado = True
                 PanelLogueo.Visible = False
                 PanelGrafico.Visible = True
@@ -855,7 +856,7 @@ Partial Public Class Principal
         End If
 
         If txtUsuario.Text = "u2" Then
-            If mtxtPassword.Text = "5678" Then
+            If String.Equals(mtxtPassword.Text, ConfigurationManager.AppSettings("ClaveU2")) Then
                 Logeado2 = True
                 PanelLogueo.Visible = False
                 PanelGrafico.Visible = True

@@ -36,6 +36,12 @@ Public Class InicioTests
         Assert.Equal("ConexionMenu DatosMenu AbrirArchivoMenu", Activos())
         x.Conectar("u2", "5678")
         Assert.Equal("ConexionMenu DatosMenu PedirDatosDassMenu AbrirArchivoMenu GenerarArchivoMenu BorrarDatosDassMenu GraficoMenu ConfigurarMenu FirmwareMenu", Activos())
+
+        ' The passwords come from the program's .config file; its code holds neither.
+        Dim programa As Byte() = File.ReadAllBytes(GetType(Principal).Assembly.Location)
+        Dim texto As String = Text.Encoding.Unicode.GetString(programa) & Text.Encoding.Unicode.GetString(programa, 1, programa.Length - 1)
+        Assert.DoesNotContain("1234", texto)
+        Assert.DoesNotContain("5678", texto)
     End Sub
 
     <Fact>
