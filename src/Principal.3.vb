@@ -776,9 +776,9 @@ Partial Public Class Principal
         actual = CurDir()
 
 
-        ' CurDir is the process working directory, which can differ from this program's folder;
-        ' the bootloader is looked for there.
-        Shell(CurDir() & "\DassBootloader.exe", AppWinStyle.NormalFocus)
+        ' The bootloader is looked for in this program's folder: the working directory (CurDir)
+        ' can be another one, such as the folder a file dialog last opened.
+        Shell(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "DassBootloader.exe"), AppWinStyle.NormalFocus)
 
     End Sub
 

@@ -84,16 +84,23 @@ Public Class DescargaTests
         Next
     End Sub
 
+    ' The bootloader is the one in the program's folder, wherever a file dialog left the working
+    ' folder (on Windows they move it).
     <Fact>
     Public Sub ActualizarFirmwareCierraElPuertoYArrancaElBootloader()
         Dim registro As String = Path.Combine(Environment.CurrentDirectory, "DassBootloader.log")
         File.Delete(registro)
         x.Conectar()
-        x.Pulsar(x.P.ActualizarFirmwareToolStripMenuItem)
-        x.Esperar(Function() x.Recibio("AA 00 06 0B 55 55"), "for the command at the unit")
-        Assert.False(x.Ui(Function() x.P.SerialPort1.IsOpen))
-        x.Esperar(Function() File.Exists(registro) AndAlso File.ReadAllText(registro) <> "", "for the bootloader")
-        Assert.Equal("DassBootloader started in " & Environment.CurrentDirectory, File.ReadAllText(registro).Trim())
+        Environment.CurrentDirectory = Path.GetTempPath()
+        Try
+            x.Pulsar(x.P.ActualizarFirmwareToolStripMenuItem)
+            x.Esperar(Function() x.Recibio("AA 00 06 0B 55 55"), "for the command at the unit")
+            Assert.False(x.Ui(Function() x.P.SerialPort1.IsOpen))
+            x.Esperar(Function() File.Exists(registro) AndAlso File.ReadAllText(registro) <> "", "for the bootloader")
+            Assert.Equal("DassBootloader started in " & Environment.CurrentDirectory, File.ReadAllText(registro).Trim())
+        Finally
+            Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        End Try
     End Sub
 
 End Class
