@@ -245,7 +245,9 @@ Partial Public Class Principal
         ' InvokeRequired required compares the thread ID of the
         ' calling thread to the thread ID of the creating thread.
         ' If these threads are different, it returns true.
-        If FormVSoft.InvokeRequired Then
+        ' The form is asked, as in SetText: FormVSoft on this thread would be a new instance of
+        ' its own, and the dialog would open on the serial thread.
+        If Me.InvokeRequired Then
             Dim d As New SetVSoftCallback(AddressOf SetVSoft)
             Me.Invoke(d, New Object() {[text]})
         Else

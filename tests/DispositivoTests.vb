@@ -138,6 +138,8 @@ Public Class DispositivoTests
         x.Pulsar(x.P.ComprobarVersionToolStripMenuItem)
         Dim dialogo As FormVSoft = x.Dialogo(Of FormVSoft)()
         Assert.Equal("Version Firmware DASS: V9.9", dialogo.Invoke(Function() dialogo.LabelVersion.Text))
+        ' On the form's thread, not on the serial one.
+        Assert.Equal(False, dialogo.Invoke(Function() x.P.InvokeRequired))
         dialogo.Invoke(Sub() dialogo.BtAceptar.PerformClick())
     End Sub
 
