@@ -71,10 +71,11 @@ Partial Public Class Principal
         '  SE PREPARAN LOS DATOS 
 
 
-        If grid.RowCount <> 0 Then
+        ' The last grid row is the new-entry row, which holds no record: a chart needs one row more.
+        If grid.RowCount > 1 Then
 
             ' The loop stops one row short, treating the last grid row as holding no record, as a
-            ' DataGridView's new-entry row does. The axis maximum below reads that same row,
+            ' DataGridView's new-entry row does. The axis maximum below reads the last record,
             ' RowCount - 2.
             For i = 0 To grid.RowCount - 2
 

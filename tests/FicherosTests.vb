@@ -85,6 +85,13 @@ Public Class FicherosTests
         Assert.Equal({"Pulsador Verde 2/4", "Pulsador Amarillo 0/4", "Pulsador Rojo 1/4", "Pulsador Blanco 0/4", "Pulsador Apagado 1/4"},
                      curvas().Select(Function(c) c.Label.Text))
         Assert.All(curvas(), Sub(c) Assert.IsType(Of ZedGraph.PieItem)(c))
+
+        ' A table with no records draws nothing, and the program goes on.
+        File.WriteAllLines(fichero, {"Fecha;Color;Pulsador"})
+        Abrir(fichero)
+        x.Esperar(Function() Variables.MiTabla.Rows.Count = 0)
+        x.Pulsar(x.P.btGenerarGraficoLn2)
+        Assert.Empty(curvas())
     End Sub
 
     <Fact>
