@@ -705,15 +705,20 @@ Partial Public Class Principal
 
 
         ' txtIdTren must hold at least eight characters, each fitting in a byte; otherwise the
-        ' exception is raised outside the Try. Characters after the eighth are not sent.
-        Commando(4) = CByte(AscW(txtIdTren.Text(0)))
-        Commando(5) = CByte(AscW(txtIdTren.Text(1)))
-        Commando(6) = CByte(AscW(txtIdTren.Text(2)))
-        Commando(7) = CByte(AscW(txtIdTren.Text(3)))
-        Commando(8) = CByte(AscW(txtIdTren.Text(4)))
-        Commando(9) = CByte(AscW(txtIdTren.Text(5)))
-        Commando(10) = CByte(AscW(txtIdTren.Text(6)))
-        Commando(11) = CByte(AscW(txtIdTren.Text(7)))
+        ' error is shown and nothing is sent. Characters after the eighth are not sent.
+        Try
+            Commando(4) = CByte(AscW(txtIdTren.Text(0)))
+            Commando(5) = CByte(AscW(txtIdTren.Text(1)))
+            Commando(6) = CByte(AscW(txtIdTren.Text(2)))
+            Commando(7) = CByte(AscW(txtIdTren.Text(3)))
+            Commando(8) = CByte(AscW(txtIdTren.Text(4)))
+            Commando(9) = CByte(AscW(txtIdTren.Text(5)))
+            Commando(10) = CByte(AscW(txtIdTren.Text(6)))
+            Commando(11) = CByte(AscW(txtIdTren.Text(7)))
+        Catch ex As Exception
+            MsgBox(ex.Message)
+            Exit Sub
+        End Try
 
 
         Commando(12) = &H55

@@ -99,6 +99,11 @@ Public Class DispositivoTests
     Public Sub IdTrenEscritoSeLeeDeVuelta()
         x.Conectar()
         x.Pulsar(x.P.ConfigurarParametrosMenu)
+        ' A shorter id is not sent: its error shows, and the program goes on.
+        x.Ui(Sub() x.P.txtIdTren.Text = "TREN42")
+        x.P.BeginInvoke(New Action(Sub() x.P.btModificarIDtrenParametro.PerformClick()))
+        x.Aceptar()
+        Assert.False(x.Recibio("AA 00 0E 06"))
         x.Ui(Sub() x.P.txtIdTren.Text = "TREN0042")
         x.Pulsar(x.P.btModificarIDtrenParametro, Sub() x.P.txtIdTren.Text = "")
         x.Esperar(Function() x.P.txtIdTren.Text = "TREN0042")
