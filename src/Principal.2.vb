@@ -275,7 +275,7 @@ Partial Public Class Principal
             Me.Invoke(d, New Object() {[yeard], [month], [day], [hour], [minute], [second]})
         Else
 
-            Me.DatePicker1.Value.AddDays([day])
+            Me.DatePicker1.Value = DateSerial(2000 + CInt([yeard]), CInt([month]), CInt([day]))
 
             Me.TxtYeard.Text = yeard
             Me.TxtMonth.Text = month

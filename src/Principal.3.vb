@@ -280,7 +280,8 @@ Partial Public Class Principal
         Catch ex As System.Exception
             MsgBox(ex.Message)
         Finally
-
+            ' An error above skips the Close in the Try, which would leave the file open.
+            If Sr IsNot Nothing Then Sr.Close()
         End Try
 
         ' This returns the MiTabla field itself, not a copy.
