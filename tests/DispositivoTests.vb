@@ -101,7 +101,7 @@ Public Class DispositivoTests
         x.Pulsar(x.P.ConfigurarParametrosMenu)
         ' A shorter id is not sent: its error shows, and the program goes on.
         x.Ui(Sub() x.P.txtIdTren.Text = "TREN42")
-        x.P.BeginInvoke(New Action(Sub() x.P.btModificarIDtrenParametro.PerformClick()))
+        x.PulsarSinEsperar(x.P.btModificarIDtrenParametro)
         x.Aceptar()
         Assert.False(x.Recibio("AA 00 0E 06"))
         x.Ui(Sub() x.P.txtIdTren.Text = "TREN0042")

@@ -78,6 +78,10 @@ Public Class Programa
         P.BeginInvoke(New Action(Sub() menu.PerformClick()))
     End Sub
 
+    Public Sub PulsarSinEsperar(ByVal boton As Button)
+        P.BeginInvoke(New Action(Sub() boton.PerformClick()))
+    End Sub
+
     Public Sub Esperar(ByVal condicion As Func(Of Boolean), Optional ByVal que As String = "")
         Dim limite As DateTime = DateTime.Now.AddSeconds(20)
         Do Until Ui(condicion)
