@@ -502,7 +502,7 @@ Partial Public Class Principal
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Principal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' All panels share one position and size, so only their Visible flags decide what shows.
         Me.ClientSize = New System.Drawing.Size(1280, 640)
@@ -623,7 +623,7 @@ Partial Public Class Principal
         End Try
     End Sub
 
-    Private Sub BtConfigLamparas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtModificarConfLamp.Click
+    Private Sub BtModificarConfLamp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtModificarConfLamp.Click
         Dim Trama(17) As Byte
 
         Trama(0) = &HAA     'START BYTE

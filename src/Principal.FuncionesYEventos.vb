@@ -421,11 +421,11 @@ Partial Public Class Principal
 
 #Region "Eventos de objetos "
 
-    Private Sub btGenerarGrafico_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGenerarGraficoLn2.Click
+    Private Sub btGenerarGraficoLn2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGenerarGraficoLn2.Click
         CreateGraph(Grafico, DataGrid, 0)
     End Sub
 
-    Private Sub btGenerarGrafico2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGenerarGraficoLn.Click
+    Private Sub btGenerarGraficoLn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGenerarGraficoLn.Click
         CreateGraph(Grafico, DataGrid2, 0)
     End Sub
 
@@ -564,7 +564,7 @@ Partial Public Class Principal
         PanelLamparas.Visible = True
     End Sub
 
-    Private Sub GraficoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GraficoMenu.Click
+    Private Sub GraficoMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GraficoMenu.Click
         PanelFecha.Visible = False
         PanelGrafico.Visible = True
         PanelModificarParametro.Visible = False
@@ -676,7 +676,7 @@ Partial Public Class Principal
     End Sub
 
     ''' <summary>
-    ''' Sends the same frame as BorrarDatosDassToolStripMenuItem_Click.
+    ''' Sends the same frame as BorrarDatosDassMenu_Click.
     ''' </summary>
     Private Sub btBorrarEEPROM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btBorrarEEPROM.Click
 
@@ -735,7 +735,7 @@ Partial Public Class Principal
 
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGenerarGraficoBr.Click
+    Private Sub btGenerarGraficoBr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btGenerarGraficoBr.Click
 
 
         CreateGraph(Grafico, DataGrid2, 1)
@@ -808,7 +808,7 @@ Partial Public Class Principal
 
     End Sub
 
-    Private Sub PedirDatosDassToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PedirDatosDassMenu.Click
+    Private Sub PedirDatosDassMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PedirDatosDassMenu.Click
 
         ProgressBar1.Value = 0
         ' Emptying the temporary table first keeps a new download from appending to the previous
@@ -824,7 +824,7 @@ Partial Public Class Principal
 
     End Sub
 
-    Private Sub BorrarDatosDassToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BorrarDatosDassMenu.Click
+    Private Sub BorrarDatosDassMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BorrarDatosDassMenu.Click
 
         Dim Commando(5) As Byte
         Commando(0) = &HAA

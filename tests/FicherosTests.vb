@@ -71,7 +71,7 @@ Public Class FicherosTests
             Assert.IsType(Of ZedGraph.LineItem)(Assert.Single(curvas()))
             Assert.Equal(caso.Item2, curvas()(0).Points.Count)
         Next
-        ' Under Mono the chart's window stayed outside the form unless Form1_Load moved it back in.
+        ' Under Mono the chart's window stayed outside the form unless Principal_Load moved it back in.
         Assert.InRange(PanelDesnudo(), 0.0, 0.5)
         For Each caso In {(x.P.btGenerarGraficoBr, x.Pulsaciones.Length), (x.P.btGenerarGraficoBr2, 4)}
             x.Pulsar(caso.Item1)
