@@ -77,14 +77,14 @@ Partial Public Class Principal
                     Dim Minuto As Byte = ((RxBuffer(myindex_payload * 6 + 10) And &H7) << 3) + (RxBuffer(myindex_payload * 6 + 11) >> 5)
                     Dim SegundoHora As Byte = ((RxBuffer(myindex_payload * 6 + 11) And &H1F) << 1) + (RxBuffer(myindex_payload * 6 + 12) >> 7)
 
-                    ' Variables que guardan Ean y Pulsador
-                    Dim Ean As Byte = (RxBuffer(myindex_payload * 6 + 12) And &H70) >> 4
+                    ' Variables que guardan el color y el pulsador
+                    Dim ColorPulsador As Byte = (RxBuffer(myindex_payload * 6 + 12) And &H70) >> 4
                     ' Both fields are 3-bit values taken from the record's fifth byte: bits 6-4
                     ' and bits 3-1.
                     Dim Pulsador As Byte = (RxBuffer(myindex_payload * 6 + 12) And &HE) >> 1
 
                     ' The table can be bound to DataGrid2, so rows are added on the form's thread.
-                    Me.Invoke(New Action(Sub() AddFilaTabla(Variables.MiTablaTemp, Ano, MesAno, DiaMes, HoraDia, Minuto, SegundoHora, Ean, Pulsador)))
+                    Me.Invoke(New Action(Sub() AddFilaTabla(Variables.MiTablaTemp, Ano, MesAno, DiaMes, HoraDia, Minuto, SegundoHora, ColorPulsador, Pulsador)))
 
 
                 Next myindex_payload

@@ -10,8 +10,8 @@ Partial Public Class Principal
     Private Sub CreateGraph(ByVal zgc As ZedGraph.ZedGraphControl, ByVal grid As DataGridView, ByVal tipo As Integer)
         Dim i As Integer
         Dim Fecha As DateTime
-        Dim VelocidadActual As Integer
-        Dim CodAlarmaTiempo As Integer
+        Dim ColorPulsador As Integer
+        Dim Pulsador As Integer
         Dim Pulsaciones As PointPairList
         Dim verde As Integer
         Dim amarillo As Integer
@@ -80,8 +80,8 @@ Partial Public Class Principal
             For i = 0 To grid.RowCount - 2
 
                 Fecha = CDate(grid.Rows(i).Cells(0).Value)
-                VelocidadActual = CInt(grid.Rows(i).Cells(1).Value)
-                CodAlarmaTiempo = CInt(grid.Rows(i).Cells(2).Value)
+                ColorPulsador = CInt(grid.Rows(i).Cells(1).Value)
+                Pulsador = CInt(grid.Rows(i).Cells(2).Value)
 
 
                 xValue = New XDate(Fecha.Year, Fecha.Month, Fecha.Day, Fecha.Hour, Fecha.Minute, Fecha.Second)
@@ -89,13 +89,13 @@ Partial Public Class Principal
                 ' value is the colour code from column 1.
                 yValue = xValue
 
-                Pulsaciones.Add(yValue, VelocidadActual)
+                Pulsaciones.Add(yValue, ColorPulsador)
 
 
                 ' Codes 0 to 4 each feed one pie bucket. Any other code still raises contador, so
                 ' the slices then add up to less than the count in their labels: ten rows with one
                 ' code 7 give slices summing to 9, each labelled "/10".
-                j = VelocidadActual
+                j = ColorPulsador
 
                 If j = 0 Then
                     gris = gris + 1
@@ -325,7 +325,7 @@ Partial Public Class Principal
     ''' with ";" so ConstruirDatatable can read the file back. The grid needs at least three
     ''' columns, and an empty grid gives an empty file.
     ''' </summary>
-    Private Sub ExportDatasetToCsv(ByVal RutaCompletaArchivo As String, ByVal Separador As Char, ByVal dt As DataGridView)
+    Private Sub ExportDatasetToCsv(ByVal RutaCompletaArchivo As String, ByVal Separador As Char, ByVal grid As DataGridView)
 
         Dim FirstColum As Boolean = True
         Dim FirstRow As Boolean = True
@@ -335,21 +335,21 @@ Partial Public Class Principal
 
         Linea = ""
         Try
-            For Each row As DataGridViewRow In dt.Rows
+            For Each row As DataGridViewRow In grid.Rows
                 ' The grid's row for a new entry holds no data and is not exported.
                 If row.IsNewRow Then Continue For
                 FirstColum = True
-                For Each Celda As DataGridViewColumn In dt.Columns
+                For Each Celda As DataGridViewColumn In grid.Columns
                     If Not FirstColum Then Linea = Linea & Separador
 
                     ' A cell with no value makes ToString throw. The exception is shown, and the
                     ' file keeps the lines written before it.
-                    Linea = Linea & dt.Item(Celda.Index, row.Index).Value.ToString
+                    Linea = Linea & grid.Item(Celda.Index, row.Index).Value.ToString
                     FirstColum = False
                 Next Celda
                 ' The header is written once, just before the first row's line.
                 If FirstRow Then
-                    Sw.WriteLine(dt.Columns(0).Name & Separador & dt.Columns(1).Name & Separador & dt.Columns(2).Name)
+                    Sw.WriteLine(grid.Columns(0).Name & Separador & grid.Columns(1).Name & Separador & grid.Columns(2).Name)
                 End If
 
 
@@ -585,22 +585,22 @@ Partial Public Class Principal
     End Sub
 
     Private Sub GenerarArchivoMenu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GenerarArchivoMenu.Click
-        Dim OPF As New SaveFileDialog()
+        Dim SFD As New SaveFileDialog()
         Dim NombreFichero As String
 
-        OPF.Filter = "Archivos csv (*.csv)|*.csv"
-        OPF.CheckFileExists = False
-        OPF.OverwritePrompt = True
-        OPF.Title = "Guardar Datos en Fichero"
+        SFD.Filter = "Archivos csv (*.csv)|*.csv"
+        SFD.CheckFileExists = False
+        SFD.OverwritePrompt = True
+        SFD.Title = "Guardar Datos en Fichero"
 
-        OPF.ShowDialog()
+        SFD.ShowDialog()
 
-        If OPF.FileName <> "" Then
+        If SFD.FileName <> "" Then
             ' Creating the writer creates or empties the chosen file before the export opens it
             ' again.
-            Dim writer As New StreamWriter(OPF.FileName)
+            Dim writer As New StreamWriter(SFD.FileName)
             writer.Close()
-            NombreFichero = OPF.FileName
+            NombreFichero = SFD.FileName
 
             ExportDatasetToCsv(NombreFichero, ";"c, DataGrid2)
 
@@ -657,17 +657,17 @@ Partial Public Class Principal
 
     Private Sub btPedirIDtren_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btPedirIDtren.Click
         ' A VB array bound is an upper index, so bound 5 gives the six bytes of the frame.
-        Dim CommandoComprobarConeccion(5) As Byte
+        Dim CommandoPedirIDtren(5) As Byte
 
-        CommandoComprobarConeccion(0) = &HAA
-        CommandoComprobarConeccion(1) = &H0
-        CommandoComprobarConeccion(2) = &H6
-        CommandoComprobarConeccion(3) = &H5
-        CommandoComprobarConeccion(4) = &H55
-        CommandoComprobarConeccion(5) = &H55
+        CommandoPedirIDtren(0) = &HAA
+        CommandoPedirIDtren(1) = &H0
+        CommandoPedirIDtren(2) = &H6
+        CommandoPedirIDtren(3) = &H5
+        CommandoPedirIDtren(4) = &H55
+        CommandoPedirIDtren(5) = &H55
 
         Try
-            SerialPort1.Write(CommandoComprobarConeccion, 0, CommandoComprobarConeccion.Length)
+            SerialPort1.Write(CommandoPedirIDtren, 0, CommandoPedirIDtren.Length)
         Catch ex As Exception
             DesconectarMenu_Click(Me, e)
         End Try
@@ -791,17 +791,17 @@ Partial Public Class Principal
 
     Private Sub ComprobarVersionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComprobarVersionToolStripMenuItem.Click
 
-        Dim CommandoComprobarConeccion(5) As Byte
+        Dim CommandoComprobarVersion(5) As Byte
 
-        CommandoComprobarConeccion(0) = &HAA
-        CommandoComprobarConeccion(1) = &H0
-        CommandoComprobarConeccion(2) = &H6
-        CommandoComprobarConeccion(3) = &HC
-        CommandoComprobarConeccion(4) = &H55
-        CommandoComprobarConeccion(5) = &H55
+        CommandoComprobarVersion(0) = &HAA
+        CommandoComprobarVersion(1) = &H0
+        CommandoComprobarVersion(2) = &H6
+        CommandoComprobarVersion(3) = &HC
+        CommandoComprobarVersion(4) = &H55
+        CommandoComprobarVersion(5) = &H55
 
         Try
-            SerialPort1.Write(CommandoComprobarConeccion, 0, CommandoComprobarConeccion.Length)
+            SerialPort1.Write(CommandoComprobarVersion, 0, CommandoComprobarVersion.Length)
         Catch ex As Exception
             DesconectarMenu_Click(Me, e)
         End Try
