@@ -228,8 +228,6 @@ Partial Public Class Principal
             ' compare text.
             Variables.MiTablaTemp.DefaultView.Sort = "Fecha"
 
-
-            Dim CntFilas As Integer = Variables.MiTablaTemp.Rows.Count
             ' Clearing first makes the grid rebind even though the same table object is assigned
             ' again.
             DataGrid2.DataSource = Nothing
@@ -437,8 +435,6 @@ Partial Public Class Principal
 
     Private Sub BtPedirFecha_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtPedirFecha.Click
 
-        Dim mystring As String = "hola"
-        Dim myStringBuilder As New StringBuilder()
         Dim Trama(5) As Byte
 
         Trama(0) = &HAA     'START BYTE

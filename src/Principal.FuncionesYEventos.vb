@@ -18,11 +18,9 @@ Partial Public Class Principal
         Dim rojo As Integer
         Dim blanco As Integer
         Dim gris As Integer
-        Dim total As Integer
         Dim contador As Integer
 
 
-        total = 0
         verde = 0
         amarillo = 0
         rojo = 0
@@ -31,8 +29,6 @@ Partial Public Class Principal
         contador = 0
 
         Dim xValue As Double
-        Dim yValue As Double
-        Dim j As Integer
 
 
         Grafico.Visible = True
@@ -85,35 +81,29 @@ Partial Public Class Principal
 
 
                 xValue = New XDate(Fecha.Year, Fecha.Month, Fecha.Day, Fecha.Hour, Fecha.Minute, Fecha.Second)
-                ' yValue carries the same XDate as xValue and is passed as the X coordinate. The Y
-                ' value is the colour code from column 1.
-                yValue = xValue
-
-                Pulsaciones.Add(yValue, ColorPulsador)
+                ' The Y value is the colour code from column 1.
+                Pulsaciones.Add(xValue, ColorPulsador)
 
 
                 ' Codes 0 to 4 each feed one pie bucket. Any other code still raises contador, so
                 ' the slices then add up to less than the count in their labels: ten rows with one
                 ' code 7 give slices summing to 9, each labelled "/10".
-                j = ColorPulsador
-
-                If j = 0 Then
+                If ColorPulsador = 0 Then
                     gris = gris + 1
                 End If
-                If j = 1 Then
+                If ColorPulsador = 1 Then
                     verde = verde + 1
                 End If
-                If j = 2 Then
+                If ColorPulsador = 2 Then
                     amarillo = amarillo + 1
                 End If
-                If j = 3 Then
+                If ColorPulsador = 3 Then
                     rojo = rojo + 1
                 End If
-                If j = 4 Then
+                If ColorPulsador = 4 Then
                     blanco = blanco + 1
                 End If
 
-                total = total + 1
                 contador = contador + 1
 
             Next
@@ -134,7 +124,7 @@ Partial Public Class Principal
                 myCurve.Symbol.Size = 10
             End If
             If tipo = 1 Then
-                Dim myBar As BarItem = myPane.AddBar("Pulsaciones", Pulsaciones, Color.DarkRed)
+                myPane.AddBar("Pulsaciones", Pulsaciones, Color.DarkRed)
             End If
 
             If (tipo = 1) Or (tipo = 0) Then
@@ -197,12 +187,11 @@ Partial Public Class Principal
             If tipo = 2 Then
                 ' pintqamos el grafico de circulos 
 
-                Dim slice1 As PieItem = myPane.AddPieSlice(verde, Color.Green, 0.0, "Pulsador Verde " & verde.ToString & "/" & contador.ToString)
-                Dim slice2 As PieItem = myPane.AddPieSlice(amarillo, Color.Yellow, 0.0, "Pulsador Amarillo " & amarillo.ToString & "/" & contador.ToString)
-                Dim slice3 As PieItem = myPane.AddPieSlice(rojo, Color.Red, 0.0, "Pulsador Rojo " & rojo.ToString & "/" & contador.ToString)
-                Dim slice4 As PieItem = myPane.AddPieSlice(blanco, Color.White, 0.0, "Pulsador Blanco " & blanco.ToString & "/" & contador.ToString)
-                Dim slice5 As PieItem = myPane.AddPieSlice(gris, Color.Gray, 0.0, "Pulsador Apagado " & gris.ToString & "/" & contador.ToString)
-                Dim c As CurveList = myPane.CurveList
+                myPane.AddPieSlice(verde, Color.Green, 0.0, "Pulsador Verde " & verde.ToString & "/" & contador.ToString)
+                myPane.AddPieSlice(amarillo, Color.Yellow, 0.0, "Pulsador Amarillo " & amarillo.ToString & "/" & contador.ToString)
+                myPane.AddPieSlice(rojo, Color.Red, 0.0, "Pulsador Rojo " & rojo.ToString & "/" & contador.ToString)
+                myPane.AddPieSlice(blanco, Color.White, 0.0, "Pulsador Blanco " & blanco.ToString & "/" & contador.ToString)
+                myPane.AddPieSlice(gris, Color.Gray, 0.0, "Pulsador Apagado " & gris.ToString & "/" & contador.ToString)
 
 
                 myPane.XAxis.IsVisible = False
@@ -233,8 +222,6 @@ Partial Public Class Principal
         Dim Propiedades() As String
         Dim i As Integer
 
-        Dim Errores As Boolean = False
-
 
         ' Se hace esto para que se vacie el datatable por si hubiera datos
         MiTabla.Clear()
@@ -254,7 +241,7 @@ Partial Public Class Principal
 
             ' Crees las columnas en el datatable
             For i = 0 To Propiedades.Length - 1
-                MiTabla.Columns.Add(New DataColumn(Propiedades(i).ToString))
+                MiTabla.Columns.Add(New DataColumn(Propiedades(i)))
             Next
 
             While Sr.Peek <> -1
@@ -265,7 +252,7 @@ Partial Public Class Principal
 
                 ' rellenas la fila con la informacion de las propiedades 
                 For i = 0 To Propiedades.Length - 1
-                    fila.Item(i) = Propiedades(i).ToString
+                    fila.Item(i) = Propiedades(i)
                 Next
 
 
@@ -365,21 +352,13 @@ Partial Public Class Principal
     End Sub
 
     ' ponemos las filas en la tabla temporal
-    Private Function AddFilaTabla(ByVal MiTablaTemp As DataTable, ByVal Year As Integer, ByVal Month As Integer, ByVal Day As Integer, ByVal Hour As Integer, ByVal Minute As Integer, ByVal Second As Integer, _
+    Private Sub AddFilaTabla(ByVal MiTablaTemp As DataTable, ByVal Year As Integer, ByVal Month As Integer, ByVal Day As Integer, ByVal Hour As Integer, ByVal Minute As Integer, ByVal Second As Integer, _
                                 ByVal Color As Integer, ByVal Pulsador As Integer)
 
 
-        Dim Sr As StreamReader
-        Dim FechaEntera As DateTime
         Dim Fechayhora As DateTime
-        Dim FechaaPasar As DateTime
         Dim stringtabla As String
         Dim fila As DataRow
-        Dim actual As String
-        Dim Propiedades() As String
-        Dim i As Integer
-        ' PARA LOS ERRORES DE FORMATO entre otros...
-        Dim Errores As Boolean = False
 
 
         fila = MiTablaTemp.NewRow()
@@ -393,11 +372,7 @@ Partial Public Class Principal
             ' gives "2023-05-07 14:03:09". Records with a zero year, month or day are skipped. A
             ' month, day or time out of range makes the DateTime constructor throw, and nothing
             ' here catches it.
-            FechaaPasar = New DateTime(Year + 2000, Month, Day, Hour, Minute, Second)
-
             Fechayhora = New DateTime(Year + 2000, Month, Day, Hour, Minute, Second)
-
-            FechaEntera = New DateTime(Year + 2000, Month, Day, Hour, Minute, Second)
             ' The date is stored as year-first, zero-padded text, so sorting the "Fecha" column as
             ' strings also sorts it by time.
             stringtabla = Fechayhora.ToString("yyyy-MM-dd HH:mm:ss")
@@ -412,7 +387,7 @@ Partial Public Class Principal
             MiTablaTemp.Rows.Add(fila)
         End If
 
-    End Function
+    End Sub
 
 
 
@@ -610,12 +585,9 @@ Partial Public Class Principal
 
     Private Sub actualizargrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles actualizargrid.Click
 
-        Dim cuenta As Integer
-
         ' Sort needs a column named "Fecha". The grid bound to the table shows its DefaultView, so
         ' rows appear in date order.
         MiTablaTemp.DefaultView.Sort = "Fecha"
-        cuenta = MiTablaTemp.Rows.Count
 
         DataGrid2.DataSource = Nothing
         DataGrid2.DataSource = MiTablaTemp
@@ -762,7 +734,6 @@ Partial Public Class Principal
     Private Sub ActualizarFirmwareToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ActualizarFirmwareToolStripMenuItem.Click
 
         Dim CommandoFirmware(5) As Byte
-        Dim actual As String
         CommandoFirmware(0) = &HAA
         CommandoFirmware(1) = &H0
         CommandoFirmware(2) = &H6
@@ -779,8 +750,6 @@ Partial Public Class Principal
         ' Closing the port releases it before the bootloader starts. This runs even when the write
         ' failed, in which case the disconnect runs twice.
         DesconectarMenu_Click(Me, e)
-
-        actual = CurDir()
 
 
         ' The bootloader is looked for in this program's folder: the working directory (CurDir)
