@@ -261,13 +261,10 @@ Partial Public Class Principal
 
             End While
 
-
-            Sr.Close()
-
         Catch ex As System.Exception
             MsgBox(ex.Message)
         Finally
-            ' An error above skips the Close in the Try, which would leave the file open.
+            ' The file is closed here whether or not the read failed.
             If Sr IsNot Nothing Then Sr.Close()
         End Try
 
